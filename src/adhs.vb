@@ -493,7 +493,7 @@ Public Class adhs
 
                                         If oItem.Type = DvItemTypes.dvMailItem Then
                                             If oItems.Item(J).Attachments.Count > 0 Then
-                                                For K = 0 To oItems.Item(J).Attachments.Count
+                                                For K = 0 To oItems.Item(J).Attachments.Count - 1
                                                     ' Attachment files are named after the item plus
                                                     ' ".$" and the index as two hex digits, e.g. index
                                                     ' 10 gives ".$0A".
@@ -523,7 +523,7 @@ Public Class adhs
                                         End If
                                         If oItem.Type = DvItemTypes.dvMailItem Then
                                             If oItems.Item(J).Attachments.Count > 0 Then
-                                                For K = 0 To oItems.Item(J).Attachments.Count
+                                                For K = 0 To oItems.Item(J).Attachments.Count - 1
                                                     If Not File.Exists(sFilename & ".$" & FileExt(K)) Then
                                                         RichTextBox501.Text &= "Fehler Verknüpfung Mailanhang " & sFilename & " Nr." & K & vbLf
                                                         R = R + 1
@@ -556,7 +556,7 @@ Public Class adhs
                                             R = R + 1
                                         End If
                                         If oAddressItem.Attachments.Count > 0 Then
-                                            For K = 0 To oAddressItem.Attachments.Count
+                                            For K = 0 To oAddressItem.Attachments.Count - 1
                                                 If Not File.Exists(sFilename & ".$" & FileExt(K)) Then
                                                     RichTextBox501.Text &= "Fehler Adressanhang " & sFilename & " Nr." & K & vbLf
                                                     R = R + 1
@@ -570,7 +570,7 @@ Public Class adhs
                                             R = R + 1
                                         End If
                                         If oAddressItem.Attachments.Count > 0 Then
-                                            For K = 0 To oAddressItem.Attachments.Count
+                                            For K = 0 To oAddressItem.Attachments.Count - 1
                                                 If Not File.Exists(sFilename & ".$" & FileExt(K)) Then
                                                     RichTextBox501.Text &= "Fehler Verknüpfung Adressanhang " & sFilename & " Nr." & K & vbLf
                                                     R = R + 1

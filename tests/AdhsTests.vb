@@ -118,19 +118,20 @@ Public Class AdhsTests
         ServeRoot()
         Dim Row As String = ";0;2019-05-01 12:00:00" & vbLf
         Put("archive/user/archive.dat", "Benutzer" & vbLf &
-            "dvMailItem;M1;m1;1;2019-05-01 12:00:00" & vbLf &
+            "dvMailItem;M1;m1;2;2019-05-01 12:00:00" & vbLf &
             "dvDocumentItem;D1;d1" & Row &
             "dvAddressItem;A1;a1;1;2019-05-01 12:00:00" & vbLf &
             "dvMailItem;M2;" & DvRoot & "\archive\system\david\errlog\e1" & Row &
             "dvMailItem;M3;" & DvRoot & "\other\v1;1;2019-05-01 12:00:00" & vbLf &
+            "dvAddressItem;A2;" & DvRoot & "\other\a2;1;2019-05-01 12:00:00" & vbLf &
             "dvMailItem;M4;/outside/x1" & Row &
             "dvMailItem;M5;/outside/x2" & Row)
         Put("archive/user/m1.001")
         Put("archive/user/m1.$00")
-        Put("archive/user/a1.001")
         Put("archive/user/a1.$00")
         Put("other/v1.$00")
-        Put("other/v1.$01")
+        Put("other/a2.001")
+        Put("other/a2.$00")
         Put("archive/user/pck/archive.dat", "Gepackt" & vbLf & "dvMailItem;P1;p1" & Row & "dvTiffItem;P2;p2" & Row)
         Put("archive/user/pck/archive.pck")
         Put("archive/media/archive.dat", "Medien" & vbLf & "dvDocumentItem;F1;f1" & Row)
@@ -143,7 +144,7 @@ Public Class AdhsTests
         Dim Expected As String = vbLf & vbLf &
             "Fehler Mailanhang " & DvRoot & "\archive\user\m1 Nr.1" & vbLf &
             "Fehler dvDocumentItem " & DvRoot & "\archive\user\d1.001" & vbLf &
-            "Fehler Adressanhang " & DvRoot & "\archive\user\a1 Nr.1" & vbLf &
+            "Fehler dvAddressItem " & DvRoot & "\archive\user\a1.001" & vbLf &
             "Fehler ErrLog dvMailItem " & DvRoot & "\archive\system\david\errlog\e1.001" & vbLf &
             "Fehler Verknüpfung dvMailItem " & DvRoot & "\other\v1.001" & vbLf &
             "ArcUtil anwenden auf user" & vbLf &
@@ -156,7 +157,7 @@ Public Class AdhsTests
         Assert.Equal("Start der Überprüfung von DvApi32 Stand-in", Log(0))
         Dim Folders As String() = Log.Skip(4).TakeWhile(Function(Line) Line <> "").OrderBy(Function(Line) Line).ToArray()
         Assert.Equal({"media", "user", "user/pck"}, Folders)
-        Assert.Contains("Überprüfung abgeschlossen (10 Objekte, 7 Fehler)", Log)
+        Assert.Contains("Überprüfung abgeschlossen (11 Objekte, 7 Fehler)", Log)
         Assert.Contains(Expected, File.ReadAllText("adhs.log"))
         Assert.True(Form.Button301.Enabled)
     End Sub
