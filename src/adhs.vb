@@ -162,11 +162,11 @@ Public Class adhs
 
         Try
             RichTextBox501.Text &= "Suche David Server via dvapi32" & vbLf
-            Dim audval01 As DvApi32.DvISEAPI
-            audval01 = CreateObject("DVOBJAPILib.DvISEAPI")
+            Dim oDvApi As DvApi32.DvISEAPI
+            oDvApi = CreateObject("DVOBJAPILib.DvISEAPI")
             Dim oAccount As DvApi32.Account
             ' If Logon throws, control goes to the registry lookup in the catch.
-            oAccount = audval01.Logon
+            oAccount = oDvApi.Logon
             ' Lowercased once so every path built from it compares equal to the lowercased file
             ' names in Untersuchung.
             DvRoot = LCase(oAccount.DavidRoot)
@@ -411,7 +411,7 @@ Public Class adhs
         dtAnhanced.Columns.Add("Status", Type.GetType("System.String"))
         dtAnhanced.Rows.Add("")
 
-        Dim audval01 As DvApi32.DvISEAPI
+        Dim oDvApi As DvApi32.DvISEAPI
         Dim oAccount As DvApi32.Account
         Dim oArchive As DvApi32.Archive
         Dim oItems As DvApi32.MessageItems
@@ -423,8 +423,8 @@ Public Class adhs
         Dim GroupID, I, R As Integer
 
         If dtArchive.Rows.Count > 0 Then
-            audval01 = CreateObject("DVOBJAPILib.DvISEAPI")
-            oAccount = audval01.Logon
+            oDvApi = CreateObject("DVOBJAPILib.DvISEAPI")
+            oAccount = oDvApi.Logon
             ' Closes every file opened with FileOpen so number 1 is free. Output mode below
             ' truncates the log, and StopCheck appends the screen report after FileClose(1).
             FileClose()
