@@ -597,7 +597,7 @@ Public Class adhs
     ''' the last two digits remain, so 256 gives "00".
     ''' </summary>
     Private Function FileExt(Wert As Integer) As String
-        Return Strings.Right("00" & Hex(Wert).ToString, 2)
+        Return Strings.Right("00" & Hex(Wert), 2)
     End Function
 
     ''' <summary>
